@@ -798,7 +798,7 @@ Public Class Form1
     ''' When pressed, the tree starts after the StatementLineItems row; otherwise it shows every row
     ''' after the first.
     ''' </summary>
-    Private Sub Filter_Click(sender As Object, e As EventArgs)
+    Private Sub Filter_Click(sender As Object, e As EventArgs) Handles Filter.Click
         ' apply or remove the filter
         If Filter.Pressed Then
             ExcludeItemsText = "StatementLineItems"

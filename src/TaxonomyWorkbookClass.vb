@@ -274,7 +274,7 @@ Public Class TaxonomyWorkbookClass
 
     'set the primary key on Calculation_Link
     Dim pk(2) As DataColumn
-    pk(0) = tCalculation_Link.Columns("linkrowindex")
+    pk(0) = tCalculation_Link.Columns("linkroleindex")
     pk(1) = tCalculation_Link.Columns("parent")
     pk(2) = tCalculation_Link.Columns("order")
     tCalculation_Link.PrimaryKey = pk
