@@ -323,6 +323,9 @@ Public Class Form1
         ' Now loop for the next highest node after current node looking for children
         ' Recursively search for the first parent of CurNode that has a sibling
         FoundNode = SearchNodesNextRecursive(CurNode, SearchText)
+        ' See if our search item is still there. A rebuilt list selects its first row, and so
+        ' that row's node, before the found node is selected.
+        LoadSearchList()
         If FoundNode IsNot Nothing Then
             If Not FoundNode.IsExpanded Then
                 FoundNode.Expand()
@@ -330,9 +333,6 @@ Public Class Form1
 
             TreeViewElements.SelectedNode = FoundNode
         End If
-
-        ' See if our search item is still there
-        LoadSearchList()
     End Sub
 
     ''' <summary>
@@ -355,7 +355,7 @@ Public Class Form1
 
             ' Now try the next sibling
             Node = Node.NextNode
-            If Node Is Nothing Then
+            If Node Is Nothing AndAlso Parent IsNot Nothing Then
                 ' if no sibling, then find parent's next sibling recursively
                 Node = GetNextNodeRecursive(Parent)
             End If
@@ -447,7 +447,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Returns the deepest last descendant of the previous sibling. With no previous sibling, the
-    ''' same step is repeated from the parent; Nothing is returned at the first root.
+    ''' parent is returned; Nothing is returned at the first root.
     ''' </summary>
     Private Function GetPrevNodeRecursive(Node As TreeNode) As TreeNode
         Dim Parent As TreeNode = Node.Parent
@@ -458,7 +458,7 @@ Public Class Form1
             If Parent Is Nothing Then
                 Return Nothing ' first node
             Else
-                Return GetPrevNodeRecursive(Parent) ' first node; check parent
+                Return Parent ' first child; the parent comes before it
             End If
         Else
             Return GetLastNodeRecursive(PrevNode) ' found a node; go last child
