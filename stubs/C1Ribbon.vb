@@ -329,20 +329,14 @@ Namespace C1.Win.C1Ribbon
             End Set
         End Property
 
-        ''' <summary>The width of the box that shows the chosen item.</summary>
-        Public Property TextAreaWidth As Integer
-            Get
-                Return Box.Width
-            End Get
+        ''' <summary>The width of the text beside the drop-down button.</summary>
+        Public WriteOnly Property TextAreaWidth As Integer
             Set(value As Integer)
-                Box.Width = value
+                Box.Width = value + SystemInformation.VerticalScrollBarWidth
             End Set
         End Property
 
-        Public Property DropDownStyle As RibbonComboBoxStyle
-            Get
-                Return If(Box.DropDownStyle = ComboBoxStyle.DropDownList, RibbonComboBoxStyle.DropDownList, RibbonComboBoxStyle.DropDown)
-            End Get
+        Public WriteOnly Property DropDownStyle As RibbonComboBoxStyle
             Set(value As RibbonComboBoxStyle)
                 Box.DropDownStyle = If(value = RibbonComboBoxStyle.DropDownList, ComboBoxStyle.DropDownList, ComboBoxStyle.DropDown)
             End Set

@@ -1,6 +1,7 @@
 ' Stand-in for the ComponentOne C1SuperTooltip library (namespace C1.Win.C1SuperTooltip), written
 ' for TaxonomyViewer from its callers: a WinForms ToolTip that shows the program's HTML-like tooltip
-' markup as plain text, with the tags left out. Only the members that the program uses.
+' markup as plain text, with the tags left out and the lines wrapped. Only the members that the
+' program uses.
 Imports System.Net
 Imports System.Text.RegularExpressions
 
@@ -20,8 +21,10 @@ Namespace C1.Win.C1SuperTooltip
     Public Class C1SuperTooltip
         Inherits ToolTip
 
+        ''' <summary>Tips show in a window that is not the active one too, as under a display with no window manager.</summary>
         Public Sub New(container As IContainer)
             MyBase.New(container)
+            ShowAlways = True
         End Sub
 
         Public ReadOnly Property Images As New List(Of ImageEntry)
@@ -39,14 +42,25 @@ Namespace C1.Win.C1SuperTooltip
 
         ''' <summary>
         ''' Line breaks for br tags, every other tag dropped, entities decoded, and one line for each
-        ''' line of text that is left.
+        ''' line of text that is left, wrapped between words at MaximumWidth.
         ''' </summary>
-        Private Shared Function PlainText(markup As String) As String
+        Private Function PlainText(markup As String) As String
             Dim text = Regex.Replace(markup, "<br\s*/?>", vbLf, RegexOptions.IgnoreCase)
             text = WebUtility.HtmlDecode(Regex.Replace(text, "<[^>]*>", ""))
-            Return String.Join(vbLf, From line In text.Split({vbCr, vbLf}, StringSplitOptions.None)
-                                     Where line.Trim() <> ""
-                                     Select line.Trim())
+            Dim lines As New List(Of String)
+            For Each line In text.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                Dim wrapped = ""
+                For Each word In line.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+                    If wrapped <> "" AndAlso MaximumWidth > 0 AndAlso TextRenderer.MeasureText(wrapped & " " & word, If(Font, Control.DefaultFont)).Width > MaximumWidth Then
+                        lines.Add(wrapped)
+                        wrapped = word
+                    Else
+                        wrapped = If(wrapped = "", word, wrapped & " " & word)
+                    End If
+                Next
+                If wrapped <> "" Then lines.Add(wrapped)
+            Next
+            Return String.Join(vbLf, lines)
         End Function
     End Class
 

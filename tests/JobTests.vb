@@ -91,7 +91,7 @@ Public Class JobTests
                             Return H.Form.C1SuperTooltip1.GetToolTip(H.Form.TreeViewElements)
                         End Function
             Assert.Equal("Cash" & vbLf & "Currency on hand and demand deposits." & vbLf & "xbrli:monetaryItemType", Hover(H.Node("Cash")))
-            Assert.StartsWith("Assets [Abstract]" & vbLf & "According to the definition of abstract: ""There is no data", Hover(H.Node("AssetsAbstract")))
+            Assert.StartsWith("Assets [Abstract]" & vbLf & "According to the definition of abstract", Hover(H.Node("AssetsAbstract")))
             Assert.Equal("[Abstract] Assets, Current" & vbLf & "xbrli:stringItemType", Hover(H.Node("AssetsCurrentAbstract")))
             Assert.Equal("Account not found" & vbLf & "Account information Not found", Hover(New TreeNode With {.Name = "NoSuchElement"}))
         End Using
