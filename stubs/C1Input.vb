@@ -16,11 +16,8 @@ Namespace C1.Win.C1Input
         Public Property NullText As String
         Public Property VerticalAlign As VerticalAlignEnum
 
-        ''' <summary>The text of the box; a value set is shown as its text.</summary>
-        Public Property Value As Object
-            Get
-                Return Text
-            End Get
+        ''' <summary>A value set is shown as the text of the box.</summary>
+        Public WriteOnly Property Value As Object
             Set(value As Object)
                 Text = If(value Is Nothing, "", value.ToString())
             End Set

@@ -118,10 +118,7 @@ Namespace C1.Win.C1Ribbon
 
         Public Property Tag As Object
 
-        Public Property ToolTip As String
-            Get
-                Return StripItem.ToolTipText
-            End Get
+        Public WriteOnly Property ToolTip As String
             Set(value As String)
                 StripItem.ToolTipText = value
             End Set
@@ -136,28 +133,19 @@ Namespace C1.Win.C1Ribbon
             End Set
         End Property
 
-        Public Property Enabled As Boolean
-            Get
-                Return StripItem.Enabled
-            End Get
+        Public WriteOnly Property Enabled As Boolean
             Set(value As Boolean)
                 StripItem.Enabled = value
             End Set
         End Property
 
-        Public Property SmallImage As Image
-            Get
-                Return StripItem.Image
-            End Get
+        Public WriteOnly Property SmallImage As Image
             Set(value As Image)
                 StripItem.Image = value
             End Set
         End Property
 
-        Public Property SmallImageKey As String
-            Get
-                Return StripItem.ImageKey
-            End Get
+        Public WriteOnly Property SmallImageKey As String
             Set(value As String)
                 StripItem.ImageKey = value
             End Set
@@ -241,28 +229,19 @@ Namespace C1.Win.C1Ribbon
             End Get
         End Property
 
-        Public Property Maximum As Integer
-            Get
-                Return Bar.Maximum
-            End Get
+        Public WriteOnly Property Maximum As Integer
             Set(value As Integer)
                 Bar.Maximum = value
             End Set
         End Property
 
-        Public Property [Step] As Integer
-            Get
-                Return Bar.Step
-            End Get
+        Public WriteOnly Property [Step] As Integer
             Set(value As Integer)
                 Bar.Step = value
             End Set
         End Property
 
-        Public Property Value As Integer
-            Get
-                Return Bar.Value
-            End Get
+        Public WriteOnly Property Value As Integer
             Set(value As Integer)
                 Bar.Value = value
             End Set
@@ -320,10 +299,7 @@ Namespace C1.Win.C1Ribbon
             End Set
         End Property
 
-        Public Property DroppedDown As Boolean
-            Get
-                Return Box.DroppedDown
-            End Get
+        Public WriteOnly Property DroppedDown As Boolean
             Set(value As Boolean)
                 Box.DroppedDown = value
             End Set

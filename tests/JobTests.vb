@@ -4,7 +4,10 @@ Public Class JobTests
         Using H As New Harness
             Dim Sheets As New List(Of String)
             AddHandler H.Taxonomy.TableLoadStart, Sub(s, e) Sheets.Add(H.Form.LoadingTable.Text)
-            H.LoadSample()
+            Harness.AnswerFileDialog(Harness.Sample)
+            H.StripItem("LoadExcelSchema").PerformClick()
+            Assert.True(DirectCast(H.StripItem("StatementNumber"), ToolStripComboBox).DroppedDown)
+            H.Form.StatementNumber.DroppedDown = False
             Assert.Equal({"Elements", "Presentation Link", "Calculation Link", "Definition Link", "Reference Link", "DTS", "LinkBase Summary", "Other Global Definitions"}, Sheets)
             Assert.Equal({"104000 - Statement - Statement of Financial Position", "124000 - Statement - Income Statement"}, H.Form.StatementNumber.Items.Select(Function(i) i.Text))
             Assert.Equal({104000, 124000}, H.Form.StatementNumber.Items.Select(Function(i) CInt(i.Tag)))

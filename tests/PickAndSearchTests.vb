@@ -67,9 +67,10 @@ Public Class PickAndSearchTests
             Assert.Equal("LiabilitiesAndStockholdersEquityAbstract", H.Form.TreeViewElements.SelectedNode.Name)
             Assert.Equal(3, H.Form.SearchList.Items.Count)
 
-            H.Form.SearchTerm.Text = "[Abstract]"
+            H.Form.SearchTerm.Text = "[Line"
             H.Form.SearchForward.PerformClick()
-            Assert.Equal({"Statement of Financial Position [Abstract]", "Assets [Abstract]", "[Abstract] Assets, Current", "Liabilities and Stockholders' Equity [Abstract]"}, H.Form.SearchList.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("label"))))
+            Assert.Equal({"Statement [Line Items]"}, H.Form.SearchList.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("label"))))
+            Assert.Equal("LiabilitiesAndStockholdersEquityAbstract", H.Form.TreeViewElements.SelectedNode.Name)
         End Using
     End Sub
 End Class
