@@ -271,6 +271,7 @@ Public Class Form1
 
         Taxonomy.LoadLinkRoleDataView("Presentation Link", MyLinkRoleDataView)
 
+        StatementNumber.Items.Clear()
         For Each rowView As System.Data.DataRowView In MyLinkRoleDataView
             NewItem = StatementNumber.Items.Add(rowView.Row("definition"))
             NewItem.Tag = rowView.Row("linkroleindex")

@@ -12,6 +12,9 @@ Public Class JobTests
             Assert.Equal({"104000 - Statement - Statement of Financial Position", "124000 - Statement - Income Statement"}, H.Form.StatementNumber.Items.Select(Function(i) i.Text))
             Assert.Equal({104000, 124000}, H.Form.StatementNumber.Items.Select(Function(i) CInt(i.Tag)))
             Assert.False(H.Form.PB1.Visible)
+
+            H.LoadSample()
+            Assert.Equal({104000, 124000}, H.Form.StatementNumber.Items.Select(Function(i) CInt(i.Tag)))
         End Using
     End Sub
 
