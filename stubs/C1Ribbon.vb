@@ -305,10 +305,14 @@ Namespace C1.Win.C1Ribbon
             End Set
         End Property
 
-        ''' <summary>The width of the text beside the drop-down button.</summary>
+        ''' <summary>
+        ''' The width of the text beside the drop-down button, as measured in the form's font: the box
+        ''' draws in that font and adds its borders, text margins and button.
+        ''' </summary>
         Public WriteOnly Property TextAreaWidth As Integer
             Set(value As Integer)
-                Box.Width = value + SystemInformation.VerticalScrollBarWidth
+                Box.Font = Box.Owner.FindForm().Font
+                Box.Width = value + 4 * SystemInformation.Border3DSize.Width + SystemInformation.VerticalScrollBarWidth
             End Set
         End Property
 
