@@ -275,10 +275,10 @@ Namespace C1.Win.C1Ribbon
             End Get
         End Property
 
-        ''' <summary>The list drops down wide enough for the longest item.</summary>
+        ''' <summary>The list drops down wide enough for the longest item, measured in the form's font that it draws in.</summary>
         Private Sub ShowItem(item As RibbonItem)
             Box.Items.Add(item)
-            Box.DropDownWidth = Math.Max(Box.DropDownWidth, TextRenderer.MeasureText(item.Text, Box.Font).Width + SystemInformation.VerticalScrollBarWidth)
+            Box.DropDownWidth = Math.Max(Box.DropDownWidth, TextRenderer.MeasureText(item.Text, Box.Owner.FindForm().Font).Width + SystemInformation.VerticalScrollBarWidth)
         End Sub
 
         Public Property SelectedIndex As Integer
