@@ -186,9 +186,12 @@ Public Class Form1
                 End If
 
                 ' Setting SelectedNode raises AfterSelect, which fills the path, detail and
-                ' calculation views for the first node.
-                TreeViewElements.SelectedNode = TreeViewElements.Nodes.Item(0)
-                TreeViewElements.TopNode.EnsureVisible()
+                ' calculation views for the first node. With no rows after the skipped one, the
+                ' tree stays empty.
+                If TreeViewElements.Nodes.Count <> 0 Then
+                    TreeViewElements.SelectedNode = TreeViewElements.Nodes.Item(0)
+                    TreeViewElements.TopNode.EnsureVisible()
+                End If
             Else
                 r.Close()
             End If

@@ -27,6 +27,15 @@ Public Class FileAndViewTests
             Assert.False(H.Form.Filter.Pressed)
             Assert.Equal({"StatementTable", " StatementLineItems", "  AssetsAbstract", "   AssetsCurrentAbstract"}, H.TreeOutline().Take(4))
             Assert.Equal(14, H.TreeOutline().Length)
+
+            ' A statement with only its first row leaves nothing to show.
+            Dim Table = H.Taxonomy.Dataset.Tables("Presentation_Link")
+            For Each Row In Table.Select("linkroleindex=124000 AND name<>'IncomeStatementAbstract'")
+                Table.Rows.Remove(Row)
+            Next
+            H.Form.StatementNumber.SelectedIndex = 1
+            Assert.Empty(H.TreeOutline())
+            Assert.Equal("124000 - Statement - Income Statement 0 records", H.Form.Text)
         End Using
     End Sub
 
