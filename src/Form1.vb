@@ -1087,10 +1087,12 @@ Public Class Form1
 
     ''' <summary>
     ''' Writes the format that FileOpen_Click reads, so any change to one must be matched in the
-    ''' other. Rows come out in tree order because AfterCheck keeps them sorted.
+    ''' other. Rows come out in tree order because AfterCheck keeps them sorted. With no statement
+    ''' chosen there is nothing to save, and no dialog opens.
     ''' </summary>
     Private Sub SaveFile()
         ' Save a list of accounts selected for later reload
+        If StatementNumber.SelectedItem Is Nothing Then Exit Sub
         Dim SFD1 As New SaveFileDialog()
 
         SFD1.Filter = "Text file|*.txt"

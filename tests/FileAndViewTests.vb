@@ -70,6 +70,13 @@ Public Class FileAndViewTests
     <Fact>
     Public Sub SaveWritesTheSelectionFileFromTheMenuAndTheSaveButton()
         Using H As New Harness
+            ' With no statement chosen, Save opens no dialog and writes nothing.
+            Dim Path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".txt")
+            Using Harness.AnswerFileDialog(Path)
+                H.StripItem("Save").PerformClick()
+            End Using
+            Assert.False(File.Exists(Path))
+
             H.ViewBalanceSheet()
             H.Node("Assets").Checked = True
             H.Node("Cash").Checked = True

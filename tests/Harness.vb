@@ -75,9 +75,9 @@ Public Class Harness
 
     ''' <summary>
     ''' Answers the next modal file dialog as a person would: types the path as the file name and
-    ''' presses its Open or Save button.
+    ''' presses its Open or Save button. Disposing the returned timer drops an answer no dialog took.
     ''' </summary>
-    Public Shared Sub AnswerFileDialog(Path As String)
+    Public Shared Function AnswerFileDialog(Path As String) As Timer
         Dim Answer As New Timer With {.Interval = 50}
         AddHandler Answer.Tick, Sub()
                                     Dim Dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
@@ -88,5 +88,6 @@ Public Class Harness
                                     Dialog.AcceptButton.PerformClick()
                                 End Sub
         Answer.Start()
-    End Sub
+        Return Answer
+    End Function
 End Class
