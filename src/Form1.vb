@@ -791,6 +791,7 @@ Public Class Form1
     ''' </summary>
     Private Sub SearchList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles SearchList.SelectedIndexChanged
         ' Get selected item from search list
+        If SearchList.SelectedIndex < 0 Then Exit Sub
         Dim sel As System.Data.DataRowView = MySearchListDataView(SearchList.SelectedIndex)
         If sel IsNot Nothing Then
             Dim s As String = sel("name")
