@@ -112,11 +112,14 @@ Public Class TaxonomyWorkbookClass
       Dataset.Dispose()
     End If
     Dataset = New DataSet
-    Workbook.Load(FileName)
-    ' Columns must exist before LoadTables, because the loaders write cells by column name.
-    CreateTables(Dataset)
-    LoadTables(Workbook, Dataset)
-    Workbook.Dispose()
+    Try
+      Workbook.Load(FileName)
+      ' Columns must exist before LoadTables, because the loaders write cells by column name.
+      CreateTables(Dataset)
+      LoadTables(Workbook, Dataset)
+    Finally
+      Workbook.Dispose()
+    End Try
   End Sub
 
   Private Sub CreateTables(ds As DataSet)
