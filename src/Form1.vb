@@ -1,8 +1,8 @@
 Imports System.Runtime.InteropServices
 
 Public Class Form1
-    ' TFlags ffor text extents
-    Public Const TFlags As Int32 = &H10000000
+    ' TFlags for text extents
+    Public Const TFlags As TextFormatFlags = TextFormatFlags.NoPadding
 
     ''' <summary>
     ''' Replaced by the Tag of the chosen StatementNumber item; read by LoadTreeViewElements and the
@@ -920,7 +920,7 @@ Public Class Form1
     ''' <summary>
     ''' The quick estimate is passed as the proposed size for the second measurement.
     ''' </summary>
-    Private Function MeasureTextSize(s As String, g As Graphics, f As Font, Optional Flags As Int32 = TFlags) As Size
+    Private Function MeasureTextSize(s As String, g As Graphics, f As Font, Optional Flags As TextFormatFlags = TFlags) As Size
         Dim FirstEstimate As New Size
 
         ' uses 2 step sizing - first a quick estimate, then more accurate but much slower method
