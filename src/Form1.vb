@@ -511,14 +511,12 @@ Public Class Form1
         Static LastHoverElementName As String = ""
         Dim Brief As String
         Dim Definition As String
-        Dim Typ As String
         Dim img As String
         Dim TypeName As String
         Dim Element As TaxonomyWorkbookClass.ElementClass
         Dim ActiveNode As TreeNode
 
         Definition = ""
-        Typ = ""
         img = ""
         TypeName = ""
         ActiveNode = e.Node
@@ -542,7 +540,6 @@ Public Class Form1
                         ' Spaces are removed before the type is mapped to an image name.
                         TypeName = TypeName.Replace(" ", "")
                         img = GetTypeImageName(TypeName, False)
-                        Typ = TypeName
 
                         Brief = "<table><tr>
                                <td><parm><img src='res://Info'></parm></td>
@@ -554,7 +551,7 @@ Public Class Form1
                                <parm><hr noshade size=1 style='margin:2' color=darker></parm>
                                <table><tr>
                                <td><parm><img src='res://" & img & "'></parm></td>
-                               <td><b><parm>" & Typ & "</parm></b></td>
+                               <td><b><parm>" & TypeName & "</parm></b></td>
                                </tr></table>"
                     Else
                         Brief = "<table><tr>
@@ -638,7 +635,7 @@ Public Class Form1
         If Node IsNot Nothing Then
             If Node.Name IsNot Nothing Then
                 Dim e As TaxonomyWorkbookClass.ElementClass
-                e = Taxonomy.GetElement(Node.Name.ToString)
+                e = Taxonomy.GetElement(Node.Name)
                 If e IsNot Nothing Then
                     With e
                         Prefix.Value = .prefix
@@ -876,10 +873,7 @@ Public Class Form1
     ''' </summary>
     Private Function GetTypeImage(ImageName As String) As System.Drawing.Image
         ' Get account type image given the account type
-        Dim s As String
-
-        s = ImageName
-        Select Case s
+        Select Case ImageName
             Case "Title"
                 Return My.Resources.typeTitle
             Case "Calculated"
