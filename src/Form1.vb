@@ -1149,12 +1149,12 @@ Public Class Form1
 
     Private Sub FileMenu_DropDown(sender As Object, e As EventArgs) Handles FileMenu.DropDown
         ' Disable some menu options if the file is not open
-        Dim mysense As Boolean
+        Dim WorkbookLoaded As Boolean
 
         ' Opening and saving selection files is enabled only after a workbook has been loaded.
-        mysense = Not (Taxonomy.Dataset Is Nothing)
-        FileOpen.Enabled = mysense
-        FileSave.Enabled = mysense
+        WorkbookLoaded = Taxonomy.Dataset IsNot Nothing
+        FileOpen.Enabled = WorkbookLoaded
+        FileSave.Enabled = WorkbookLoaded
     End Sub
 
     ' Show some tooltips to help the user navigate around the app
