@@ -978,7 +978,7 @@ Public Class TaxonomyWorkbookClass
   End Function
 
   Public Class Calculation_LinkClass
-    Public inkroleIndex As Integer
+    Public linkroleIndex As Integer
     Public prefix As String
     Public name As String
     Public label As String
@@ -991,7 +991,7 @@ Public Class TaxonomyWorkbookClass
     Public systemid As String
     Public Sub PopulateClass(r As DataRow)
       ' The Int16 columns depth, priority and weight widen to Integer without loss.
-      inkroleIndex = r.Item("linkroleindex")
+      linkroleIndex = r.Item("linkroleindex")
       prefix = r.Item("prefix")
       name = r.Item("name")
       label = r.Item("label")
