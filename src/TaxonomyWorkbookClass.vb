@@ -1012,16 +1012,16 @@ Public Class TaxonomyWorkbookClass
   End Class
   Public Function GetCalculationListBySchema(PresentationID As Object) As List(Of CalculationListItemClass)
     Dim ItemList As New List(Of CalculationListItemClass)
-    Dim t, tSchemaItems As DataTable
-    Dim Items, lis As EnumerableRowCollection(Of DataRow)
+    Dim tSchema, tSchemaItems As DataTable
+    Dim SchemaRows, SchemaItemRows As EnumerableRowCollection(Of DataRow)
     Dim CalcItem As CalculationListItemClass
 
-    t = Dataset.Tables("Schema")
+    tSchema = Dataset.Tables("Schema")
     tSchemaItems = Dataset.Tables("SchemaItems")
-    lis = tSchemaItems.AsEnumerable
-    Items = t.AsEnumerable
-    Dim Query = From ListItem In lis
-                Join Schema In Items On ListItem.Field(Of String)("referenced_from") Equals Schema.Field(Of String)("System_ID")
+    SchemaItemRows = tSchemaItems.AsEnumerable
+    SchemaRows = tSchema.AsEnumerable
+    Dim Query = From ListItem In SchemaItemRows
+                Join Schema In SchemaRows On ListItem.Field(Of String)("referenced_from") Equals Schema.Field(Of String)("System_ID")
                 Order By ListItem.Field(Of Integer)("ID")
                 Where Schema.Field(Of Integer)("ID") = PresentationID _
                 And ListItem.Field(Of String)("Type") = "Calculation Linkbase"
