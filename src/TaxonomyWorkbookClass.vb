@@ -574,7 +574,6 @@ Public Class TaxonomyWorkbookClass
           parent = GetCellText(worksheet, RowNumber, 8)
           arcrole = GetCellText(worksheet, RowNumber, 9)
           systemid = GetCellText(worksheet, RowNumber, 10)
-          r("systemid") = systemid
           r("linkroleindex") = LinkRoleIndex
           r("prefix") = prefix
           r("name") = name
@@ -1073,7 +1072,6 @@ Public Class TaxonomyWorkbookClass
       If Items.Count = 0 Then
         Result = Nothing
       End If
-    Else
     End If
   End Sub
 
