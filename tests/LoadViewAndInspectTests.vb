@@ -1,4 +1,4 @@
-Public Class JobTests
+Public Class LoadViewAndInspectTests
     <Fact>
     Public Sub LoadWorkbookNamesEachSheetAndListsTheStatements()
         Using H As New Harness
